@@ -22,6 +22,33 @@ Public Class UpgradeTests
     End Sub
 
     <Fact>
+    Public Sub ISUPDATA_ComparesLeadingNumbers()
+        Dim data As New CreatingData_kdczy.CreatingData_kdczy
+        Assert.False(data.ISUPDATA("4.0"))
+        Assert.True(data.ISUPDATA(""))
+        Assert.True(data.ISUPDATA("abc"))
+    End Sub
+
+    <Theory>
+    <InlineData("2.0", "c")>
+    <InlineData("3.0", "")>
+    <InlineData("9.9", "")>
+    Public Sub Creating_RunsOnlyTheCommandsOfItsVersion(ByVal banben As String, ByVal created As String)
+        Dim conn = NewDatabase()
+        Assert.Equal("3.0", New CreatingData_kdczy.CreatingData_kdczy().Creating(conn, banben))
+        Assert.Equal(created, Names(conn))
+    End Sub
+
+    <Fact>
+    Public Sub Creating_SkipsAFailingCommand()
+        Dim conn = NewDatabase()
+        Query(conn, "CREATE TABLE a (x)")
+        Assert.Equal("3.0", New CreatingData_kdczy.CreatingData_kdczy().Creating(conn, "1.0"))
+        Assert.Equal("a,b,i", Names(conn))
+        Assert.Equal("1", Query(conn, "SELECT count(*) FROM a WHERE x = 1 AND y IS NULL"))
+    End Sub
+
+    <Fact>
     Public Sub Creating_From1_0_RunsTheFiveCommandsInOrder()
         Dim conn = NewDatabase()
         Assert.Equal("3.0", New CreatingData_kdczy.CreatingData_kdczy().Creating(conn, "1.0"))
@@ -34,5 +61,6 @@ Public Class UpgradeTests
         Dim conn = NewDatabase()
         Assert.False(CreatingData_kdczy.CreatingData_kdczy.Creatingyouhuibiao(conn))
         Assert.True(CreatingData_kdczy.CreatingData_kdczy.Creatingyouhuibiaomoban(conn))
+        Assert.ThrowsAny(Of Exception)(Function() CreatingData_kdczy.CreatingData_kdczy.Creatingyouhuibiao(conn))
     End Sub
 End Class
