@@ -39,18 +39,13 @@ Public Class UpgradeTests
         Assert.Equal(created, Names(conn))
     End Sub
 
-    <Fact>
-    Public Sub Creating_SkipsAFailingCommand()
+    ' With table a already there the first command fails; it is skipped and the other four still run.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub Creating_From1_0_RunsTheFiveCommandsInOrder(ByVal firstCommandFails As Boolean)
         Dim conn = NewDatabase()
-        Query(conn, "CREATE TABLE a (x)")
-        Assert.Equal("3.0", New CreatingData_kdczy.CreatingData_kdczy().Creating(conn, "1.0"))
-        Assert.Equal("a,b,i", Names(conn))
-        Assert.Equal("1", Query(conn, "SELECT count(*) FROM a WHERE x = 1 AND y IS NULL"))
-    End Sub
-
-    <Fact>
-    Public Sub Creating_From1_0_RunsTheFiveCommandsInOrder()
-        Dim conn = NewDatabase()
+        If firstCommandFails Then Query(conn, "CREATE TABLE a (x)")
         Assert.Equal("3.0", New CreatingData_kdczy.CreatingData_kdczy().Creating(conn, "1.0"))
         Assert.Equal("a,b,i", Names(conn))
         Assert.Equal("1", Query(conn, "SELECT count(*) FROM a WHERE x = 1 AND y IS NULL"))
