@@ -14,19 +14,15 @@ Public Class UpgradeTests
         Return Query(conn, "SELECT group_concat(name) FROM (SELECT name FROM sqlite_master ORDER BY name)")
     End Function
 
-    <Fact>
-    Public Sub ISUPDATA_IsTrueForAnOlderVersionOnly()
-        Dim data As New CreatingData_kdczy.CreatingData_kdczy
-        Assert.True(data.ISUPDATA("1.0"))
-        Assert.False(data.ISUPDATA("3.0"))
-    End Sub
-
-    <Fact>
-    Public Sub ISUPDATA_ComparesLeadingNumbers()
-        Dim data As New CreatingData_kdczy.CreatingData_kdczy
-        Assert.False(data.ISUPDATA("4.0"))
-        Assert.True(data.ISUPDATA(""))
-        Assert.True(data.ISUPDATA("abc"))
+    ' An empty or non-numeric stored version counts as 0.
+    <Theory>
+    <InlineData("1.0", True)>
+    <InlineData("3.0", False)>
+    <InlineData("4.0", False)>
+    <InlineData("", True)>
+    <InlineData("abc", True)>
+    Public Sub ISUPDATA_IsTrueForAnOlderVersionOnly(ByVal banben As String, ByVal due As Boolean)
+        Assert.Equal(due, New CreatingData_kdczy.CreatingData_kdczy().ISUPDATA(banben))
     End Sub
 
     <Theory>
