@@ -1,5 +1,5 @@
 ' Compares a stored schema version with the latest version held in the string table. For a
-' recognised older version, it runs that version's schema commands on the given connection.
+' recognised older version, it runs that version's schema commands and those of each later version.
 ' ISUPDATA decides whether an upgrade is due. Creating picks the commands by exact version match
 ' and calls the shared helpers, each of which runs one command text. Creating returns the latest
 ' version in every case.
@@ -20,8 +20,8 @@ Public Class CreatingData_kdczy
         ' Any failing command is skipped and the next step still runs, so Creating still returns
         ' the latest version.
         On Error Resume Next
-        ' Matches the exact version string, not its numeric value; only two versions run commands,
-        ' and the first runs five in the order shown.
+        ' Matches the exact version string, not its numeric value; only two versions run commands.
+        ' Select Case does not fall through, so the first runs its five and then the second's one.
         Select Case banben
             Case StringTable.GetString(10)
                 Creating = latestVersion
@@ -33,6 +33,7 @@ Public Class CreatingData_kdczy
                 Creatingzhongliangqujian(conn)
                 Creating = latestVersion
                 banben = StringTable.GetString(22)
+                Creatingyjkzdlielie(conn)
             Case StringTable.GetString(22)
                 Creatingyjkzdlielie(conn)
                 Creating = latestVersion

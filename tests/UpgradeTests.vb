@@ -35,15 +35,15 @@ Public Class UpgradeTests
         Assert.Equal(created, Names(conn))
     End Sub
 
-    ' With table a already there the first command fails; it is skipped and the other four still run.
+    ' With table a already there the first command fails; it is skipped and the rest still run, 2.0's too.
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
-    Public Sub Creating_From1_0_RunsTheFiveCommandsInOrder(ByVal firstCommandFails As Boolean)
+    Public Sub Creating_From1_0_RunsItsFiveCommandsInOrderThen2_0s(ByVal firstCommandFails As Boolean)
         Dim conn = NewDatabase()
         If firstCommandFails Then Query(conn, "CREATE TABLE a (x)")
         Assert.Equal("3.0", New CreatingData_kdczy.CreatingData_kdczy().Creating(conn, "1.0"))
-        Assert.Equal("a,b,i", Names(conn))
+        Assert.Equal("a,b,c,i", Names(conn))
         Assert.Equal("1", Query(conn, "SELECT count(*) FROM a WHERE x = 1 AND y IS NULL"))
     End Sub
 
