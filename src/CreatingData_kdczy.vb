@@ -20,8 +20,8 @@ Public Class CreatingData_kdczy
         ' Any failing command is skipped and the next step still runs, so Creating still returns
         ' the latest version.
         On Error Resume Next
-        ' Matches the exact version string, not its numeric value; only two versions run commands.
-        ' Select Case does not fall through, so the first runs its five and then the second's one.
+        ' Matches the exact version string, not its numeric value; only two versions run commands,
+        ' and the first runs its five in the order shown, then the second's one.
         Select Case banben
             Case StringTable.GetString(10)
                 Creating = latestVersion
