@@ -46,31 +46,31 @@ Public Class CreatingData_kdczy
         Dim cmd As New OleDbCommand(sqlstr, conn)
         ' True only when ExecuteNonQuery reports more than zero affected rows; Creating ignores
         ' this result.
-        Return (Not cmd.ExecuteNonQuery() <= 0)
+        Return cmd.ExecuteNonQuery() > 0
     End Function
     Public Shared Function Creatingyouhuibiaomoban(ByVal conn As OleDbConnection) As Boolean
         Dim sqlstr As String = StringTable.GetString(326)
         Dim cmd As New OleDbCommand(sqlstr, conn)
-        Return (Not cmd.ExecuteNonQuery() <= 0)
+        Return cmd.ExecuteNonQuery() > 0
     End Function
     Public Shared Function Creatingzhongliangqujian(ByVal conn As OleDbConnection) As Boolean
         Dim sqlstr As String = StringTable.GetString(612)
         Dim cmd As New OleDbCommand(sqlstr, conn)
-        Return (Not cmd.ExecuteNonQuery() <= 0)
+        Return cmd.ExecuteNonQuery() > 0
     End Function
     Public Shared Function Creatingyouhuilie(ByVal conn As OleDbConnection) As Boolean
         Dim sqlstr As String = StringTable.GetString(902)
         Dim cmd As New OleDbCommand(sqlstr, conn)
-        Return (Not cmd.ExecuteNonQuery() <= 0)
+        Return cmd.ExecuteNonQuery() > 0
     End Function
     Public Shared Function Creatingzhongliangqujianlie(ByVal conn As OleDbConnection) As Boolean
         Dim sqlstr As String = StringTable.GetString(976)
         Dim cmd As New OleDbCommand(sqlstr, conn)
-        Return (Not cmd.ExecuteNonQuery() <= 0)
+        Return cmd.ExecuteNonQuery() > 0
     End Function
     Public Shared Function Creatingyjkzdlielie(ByVal conn As OleDbConnection) As Boolean
         Dim sqlstr As String = StringTable.GetString(1052)
         Dim cmd As New OleDbCommand(sqlstr, conn)
-        Return (Not cmd.ExecuteNonQuery() <= 0)
+        Return cmd.ExecuteNonQuery() > 0
     End Function
 End Class
