@@ -1,4 +1,4 @@
-' Runs the jobs through the real classes on a new SQLite file, with the example's made-up table.
+' Runs ISUPDATA, Creating and a helper on a new SQLite file, with the example's made-up table.
 Public Class UpgradeTests
     Private Function NewDatabase() As OleDbConnection
         Dim conn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & IO.Path.GetTempFileName())
@@ -7,7 +7,7 @@ Public Class UpgradeTests
     End Function
 
     Private Function Query(ByVal conn As OleDbConnection, ByVal sql As String) As String
-        Return CStr(New OleDbCommand(sql, conn).ExecuteScalar() & "")
+        Return New OleDbCommand(sql, conn).ExecuteScalar() & ""
     End Function
 
     Private Function Names(ByVal conn As OleDbConnection) As String
